@@ -8,7 +8,7 @@ Partial Public Class Form1
     Public indexitems As String
     Public indexitems1 As String
     Public y As Integer
-    Public sarray1() As String
+    Public sarray1(0) As String
     Public output As String
     Public strindex As Integer
     Public strindex1 As Integer
@@ -38,7 +38,7 @@ Partial Public Class Form1
     ''' before the return value is set. Button12_Click relies on that Nothing to stop.
     ''' </summary>
     Private Function makecompstring() As Object
-        Dim cntpos As Long
+        Dim cntpos As Integer
         Dim delimpos As Long
         oVar = sarray(0)
         oVar2 = sarray(1)

@@ -10,7 +10,6 @@ Partial Public Class Form1
 
     Declare Function Crypto Lib "cryp2007.dll" (ByVal re As Short, ByVal rn As Short, ByVal da As Short, ByVal us As Short, ByVal ne As Short, ByVal sc As Short, ByVal cf As String, ByVal ci As String, ByVal df As Short) As Short
 
-    Const a As String = vbNewLine
 
     Friend WithEvents txtqualifier As System.Windows.Forms.TextBox
     Friend WithEvents txtdelim As System.Windows.Forms.TextBox

@@ -31,7 +31,7 @@ Partial Public Class Form1
     Public str2ndsep As String
 
 
-    Public sarray() As String
+    Public sarray(1) As String
 
     Private Const a As String = vbCrLf
 
