@@ -98,11 +98,11 @@ Partial Public Class Form1
         Dim i As Integer
         Dim pathtowatch As String
         Dim temppath As String
-        Position = InStrRev(savepath, "\")
+        Position = InStrRev(savepath, Path.DirectorySeparatorChar)
         savepath = Microsoft.VisualBasic.Right(savepath, Len(savepath) - Position)
         temppath = cbosecondfile.Text
-        ' If the path has no backslash, Position is 0 and Left gets -1, which throws. The general
-        ' Catch reports that error.
+        ' If the path has no directory separator, Position is 0 and Left gets -1, which throws
+        ' before the Try.
         pathtowatch = Microsoft.VisualBasic.Left(temppath, Position - 1)
         Try
             Dim bolcheck As Boolean

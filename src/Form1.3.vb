@@ -42,9 +42,9 @@ Partial Public Class Form1
 
         newfilename = cbosecondfile.Text
 
-        ' Text must contain a backslash; for "C:\data\b.csv" index is 8, so newfilename is "b.csv"
-        ' and newoutfilepath is "C:\data".
-        index = InStrRev(newfilename, "\")
+        ' Text must contain a directory separator; for "C:\data\b.csv" index is 8, so newfilename is
+        ' "b.csv" and newoutfilepath is "C:\data".
+        index = InStrRev(newfilename, Path.DirectorySeparatorChar)
         newfilename = Microsoft.VisualBasic.Right(newfilename, Len(newfilename) - index)
 
         innernewfile = cbosecondfile.Text
@@ -574,11 +574,12 @@ Partial Public Class Form1
         End If
 
         chklstbox1.BeginUpdate()
-        ' The inserted item starts unchecked, so the check state read before the swap is applied
-        ' again.
+        ' The new item goes in below the selected one, so RemoveAt drops the old item whether or not
+        ' the list moves its selection. It starts unchecked, so the check state read before the swap
+        ' is applied again.
         If chklstbox1.GetItemChecked(chklstbox1.SelectedIndex) Then
 
-            chklstbox1.Items.Insert(chklstbox1.SelectedIndex, blah)
+            chklstbox1.Items.Insert(chklstbox1.SelectedIndex + 1, blah)
             chklstbox1.Items.RemoveAt(chklstbox1.SelectedIndex)
             chklstbox1.SelectedItem = blah
             chklstbox1.SetItemChecked(chklstbox1.SelectedIndex, True)
@@ -586,7 +587,7 @@ Partial Public Class Form1
 
         Else
 
-            chklstbox1.Items.Insert(chklstbox1.SelectedIndex, blah)
+            chklstbox1.Items.Insert(chklstbox1.SelectedIndex + 1, blah)
             chklstbox1.Items.RemoveAt(chklstbox1.SelectedIndex)
             chklstbox1.SelectedItem = blah
 
@@ -613,7 +614,7 @@ Partial Public Class Form1
         chklstbox2.BeginUpdate()
         If chklstbox2.GetItemChecked(chklstbox2.SelectedIndex) Then
 
-            chklstbox2.Items.Insert(chklstbox2.SelectedIndex, blah1)
+            chklstbox2.Items.Insert(chklstbox2.SelectedIndex + 1, blah1)
             chklstbox2.Items.RemoveAt(chklstbox2.SelectedIndex)
             chklstbox2.SelectedItem = blah1
             chklstbox2.SetItemChecked(chklstbox2.SelectedIndex, True)
@@ -621,7 +622,7 @@ Partial Public Class Form1
 
         Else
 
-            chklstbox2.Items.Insert(chklstbox2.SelectedIndex, blah1)
+            chklstbox2.Items.Insert(chklstbox2.SelectedIndex + 1, blah1)
             chklstbox2.Items.RemoveAt(chklstbox2.SelectedIndex)
             chklstbox2.SelectedItem = blah1
 

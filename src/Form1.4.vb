@@ -54,9 +54,9 @@ Partial Public Class Form1
 
         strtmp = comboresult
 
-        ' The path must contain a backslash. For "C:\data\a.txt", lngPos is 8, the name is "a.txt"
-        ' and the folder is "C:\data". With no backslash, Left gets -1 and throws outside the Try.
-        lngPos = InStrRev(comboresult, "\")
+        ' The path must contain a directory separator. For "C:\data\a.txt", lngPos is 8, the name is
+        ' "a.txt" and the folder is "C:\data". With none, Left gets -1 and throws outside the Try.
+        lngPos = InStrRev(comboresult, Path.DirectorySeparatorChar)
         comboresult = Microsoft.VisualBasic.Right(comboresult, Len(comboresult) - lngPos)
         strfirstnewpath = Microsoft.VisualBasic.Left(strtmp, lngPos - 1)
 
