@@ -63,23 +63,19 @@ Public Class ListTests
         Dim f = Prepared()
         Dim list = Ui.Ctl(Of ListView)(f, "ListView1")
         ' The top row does not move up; a moved row turns bold.
-        list.Items(0).Selected = True
-        list.Items(0).Focused = True
+        Ui.SelectRow(list, 0)
         Ui.Click(f, "Button10")
         Assert.Equal("Name", list.Items(0).Text)
         Ui.Click(f, "Button11")
         Assert.Equal({"City", "Name", "Note"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
         Assert.True(list.Items(1).Font.Bold)
         Assert.False(list.Items(0).Font.Bold)
-        list.Items(2).Selected = True
-        list.Items(2).Focused = True
+        Ui.SelectRow(list, 2)
         Ui.Click(f, "Button11")
         Assert.Equal("Note", list.Items(2).Text)
         Ui.Click(f, "Button10")
         Assert.Equal({"City|Field Data File|3", "Note|Export File|2", "Name|Field Data File|0"}, Rows(f))
-        ' Remove asks first and takes every selected row; Mono counts a selection once the list has
-        ' its window.
-        Assert.NotEqual(IntPtr.Zero, list.Handle)
+        ' Remove asks first and takes every selected row.
         list.Items(0).Selected = True
         list.Items(1).Selected = False
         list.Items(2).Selected = True

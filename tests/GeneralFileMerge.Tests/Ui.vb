@@ -38,6 +38,13 @@ Module Ui
         c.GetType().GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Selects and focuses a row as a click does; Mono counts a selection once the list has its window.</summary>
+    Sub SelectRow(ByVal list As ListView, ByVal index As Integer)
+        list.Handle.ToInt64()
+        list.Items(index).Selected = True
+        list.Items(index).Focused = True
+    End Sub
+
     ''' <summary>Writes a data file with CRLF line ends and returns its path.</summary>
     Function DataFile(ByVal ParamArray lines() As String) As String
         Dim p As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "gfm-in-" & Guid.NewGuid().ToString("N"))).FullName, "data.csv")
