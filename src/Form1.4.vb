@@ -445,6 +445,8 @@ Partial Public Class Form1
         Dim psiOpt As New ProcessStartInfo()
         With psiOpt
             .FileName = IO.Path.Combine(Application.StartupPath, "Join Files Video Tutorial.htm")
+            ' Mono's shell does not hand documents to xdg-open, so there the page goes to it directly.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then .Arguments = """" & .FileName & """" : .FileName = "xdg-open"
             ' Shell execution opens the .htm file in whatever program is associated with that file
             ' type.
             .UseShellExecute = True
@@ -458,6 +460,7 @@ Partial Public Class Form1
         Dim psiOpt As New ProcessStartInfo()
         With psiOpt
             .FileName = IO.Path.Combine(Application.StartupPath, "Create Files Video Tutorial.htm")
+            If Environment.OSVersion.Platform = PlatformID.Unix Then .Arguments = """" & .FileName & """" : .FileName = "xdg-open"
             .UseShellExecute = True
         End With
         Dim procVideo As New Process()
@@ -469,6 +472,7 @@ Partial Public Class Form1
         Dim psiOpt As New ProcessStartInfo()
         With psiOpt
             .FileName = IO.Path.Combine(Application.StartupPath, "Merge Files Video Tutorial.htm")
+            If Environment.OSVersion.Platform = PlatformID.Unix Then .Arguments = """" & .FileName & """" : .FileName = "xdg-open"
             .UseShellExecute = True
         End With
         Dim procVideo As New Process()

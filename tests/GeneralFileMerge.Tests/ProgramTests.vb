@@ -4,53 +4,48 @@ Imports System.IO
 Public Class ProgramTests
 
     Private Shared Function XDoTool(ByVal args As String) As String
-        Using p = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Using p = Process.Start(New ProcessStartInfo("timeout", "10 xdotool " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim text = p.StandardOutput.ReadToEnd()
             p.WaitForExit()
             Return text.Trim()
         End Using
     End Function
 
-    ''' <summary>The built program, started as a user starts it, refuses every activation code.</summary>
+    ''' <summary>
+    ''' The built program, started as a user starts it, refuses every activation code: each dialog
+    ''' (a new window every time it shows) is answered once, and the main window never shows.
+    ''' </summary>
     <Fact>
     Sub StartAsksForActivationAndEndsAfterFourRefusedCodes()
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GeneralFileMerge.exe")
-        Dim codes = 0, warnings = 0
-        Using program = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
+        Dim codes As New HashSet(Of String), warnings As New HashSet(Of String)
+        Using program = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
             Dim deadline = DateTime.Now.AddSeconds(90)
             Try
                 While Not program.HasExited AndAlso DateTime.Now < deadline
                     Assert.Equal("", XDoTool("search --onlyvisible --name ""^General File Merge$"""))
-                    Dim dialog = XDoTool("search --onlyvisible --name ""^Activation$""").Split(ControlChars.Lf)(0)
-                    Dim message = XDoTool("search --onlyvisible --name ""^ERROR$""").Split(ControlChars.Lf)(0)
-                    Dim answered = If(dialog <> "", dialog, message)
-                    If answered = "" Then
-                        Threading.Thread.Sleep(300)
-                        Continue While
-                    End If
-                    Threading.Thread.Sleep(500)
-                    If dialog <> "" Then
-                        XDoTool("windowfocus --sync " & dialog & " type --delay 20 CODE")
-                        XDoTool("key --window " & dialog & " Return")
-                    Else
-                        XDoTool("windowfocus --sync " & message & " key Return")
-                    End If
-                    ' An answer counts once its window has gone.
-                    Dim until = DateTime.Now.AddSeconds(5)
-                    While DateTime.Now < until AndAlso XDoTool("search --onlyvisible --name ""^(Activation|ERROR)$""").Contains(answered)
-                        Threading.Thread.Sleep(100)
-                    End While
-                    If DateTime.Now < until Then
-                        If dialog <> "" Then codes += 1 Else warnings += 1
-                    End If
+                    For Each w In XDoTool("search --onlyvisible --name ""^Activation$""").Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+                        If codes.Add(w) Then
+                            Threading.Thread.Sleep(500)
+                            XDoTool("windowfocus --sync " & w & " type --delay 20 CODE")
+                            XDoTool("windowfocus --sync " & w & " key Return")
+                        End If
+                    Next
+                    For Each w In XDoTool("search --onlyvisible --name ""^ERROR$""").Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+                        If warnings.Add(w) Then
+                            Threading.Thread.Sleep(500)
+                            XDoTool("windowfocus --sync " & w & " key Return")
+                        End If
+                    Next
+                    Threading.Thread.Sleep(200)
                 End While
                 Assert.True(program.HasExited, "the program still runs")
             Finally
                 If Not program.HasExited Then program.Kill()
             End Try
         End Using
-        Assert.Equal(4, codes)
-        Assert.Equal(2, warnings)
+        Assert.Equal(4, codes.Count)
+        Assert.Equal(2, warnings.Count)
     End Sub
 
     <Fact>
@@ -63,6 +58,35 @@ Public Class ProgramTests
         f = Ui.NewForm()
         Ui.Answer(Sub() Ui.Ctl(Of MenuItem)(f, "MenuItem2").PerformClick(), DialogResult.Yes)
         Assert.True(f.IsDisposed)
+    End Sub
+
+    ''' <summary>
+    ''' Each tutorial item hands its page in the program's folder to xdg-open, here a recorder put
+    ''' first on PATH; the page must ship beside the program.
+    ''' </summary>
+    <Fact>
+    Sub TutorialsHandTheirPageToTheBrowser()
+        Dim f = Ui.NewForm()
+        Dim record = Path.Combine(Environment.CurrentDirectory, "opened.txt")
+        File.WriteAllText("xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" > """ & record & """" & vbLf)
+        Process.Start("chmod", "+x xdg-open").WaitForExit()
+        Dim path0 = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Environment.CurrentDirectory & ":" & path0)
+        Try
+            For Each item In {"MenuItem8|Create", "MenuItem9|Merge", "MenuItem10|Join"}
+                File.Delete(record)
+                Ui.Ctl(Of MenuItem)(f, item.Split("|"c)(0)).PerformClick()
+                Dim until = DateTime.Now.AddSeconds(10)
+                While (Not File.Exists(record) OrElse New FileInfo(record).Length = 0) AndAlso DateTime.Now < until
+                    Threading.Thread.Sleep(100)
+                End While
+                Dim page = item.Split("|"c)(1) & " Files Video Tutorial.htm"
+                Assert.Equal(Path.Combine(Application.StartupPath, page), File.ReadAllText(record).Trim())
+                Assert.Contains("<li>", File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, page)))
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path0)
+        End Try
     End Sub
 
 End Class
