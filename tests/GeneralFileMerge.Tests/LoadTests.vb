@@ -1,7 +1,5 @@
 Public Class LoadTests
 
-    Private Shared ReadOnly Client As String() = {"""Name"",""Low"",""High"",""City""", """Ann"",""100"",""199"",""Oslo""", """Bob"",""200"",""299"",""Rome"""}
-
     Private Shared Function Items(ByVal f As Form1, ByVal name As String) As String()
         Return Ui.Ctl(Of CheckedListBox)(f, name).Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()
     End Function
@@ -9,7 +7,7 @@ Public Class LoadTests
     <Fact>
     Sub FirstFileListsHeaderFields()
         Dim f = Ui.NewForm()
-        Dim seen = Ui.Answer(Sub() Ui.Load(f, Ui.DataFile(Client), Nothing))
+        Dim seen = Ui.Answer(Sub() Ui.Load(f, Ui.DataFile(Ui.Client), Nothing))
         Assert.Empty(seen)
         Assert.Equal({"Name", "Low", "High", "City"}, Items(f, "chklstbox1"))
     End Sub
@@ -24,7 +22,7 @@ Public Class LoadTests
     <Fact>
     Sub ReadersRefuseWrongCodes()
         Dim f = Ui.NewForm()
-        Ui.Load(f, Ui.DataFile(Client), Nothing)
+        Ui.Load(f, Ui.DataFile(Ui.Client), Nothing)
         Dim result As Object = 0
         ' A file without the separator: the reader warns and returns Nothing, so the list stays.
         Dim seen = Ui.Answer(Sub() result = Ui.CallPrivate(f, "readfirstfile", Ui.DataFile("Name;Low", "Ann;100")))

@@ -1,8 +1,5 @@
-Imports System.IO
-
 Public Class OutputTests
 
-    Private Shared ReadOnly Client As String() = {"""Name"",""Low"",""High"",""City""", """Ann"",""100"",""199"",""Oslo""", """Bob"",""200"",""299"",""Rome"""}
     Private Shared ReadOnly Export As String() = {"""Id"",""Zip"",""Note""", """1"",""150"",""a;b""", """2"",""250"",""c""", """3"",""999"",""d"""}
 
     Private Shared Sub Choose(ByVal f As Form1, ByVal list As String, ByVal index As Integer, ByVal button As String)
@@ -20,7 +17,7 @@ Public Class OutputTests
     ' Low and High of the client file and Zip of the export file chosen; Name, City and Note listed.
     Private Shared Function ReadyToMerge() As Form1
         Dim f = Ui.NewForm()
-        Ui.Load(f, Ui.DataFile(Client), Ui.DataFile(Export))
+        Ui.Load(f, Ui.DataFile(Ui.Client), Ui.DataFile(Export))
         Choose(f, "chklstbox1", 1, "btncomp1")
         Choose(f, "chklstbox1", 2, "btncomp1")
         Choose(f, "chklstbox2", 1, "btncomp2")
@@ -40,7 +37,7 @@ Public Class OutputTests
     <Fact>
     Sub CompareMarksUnmarksAndStopsAtTwo()
         Dim f = Ui.NewForm()
-        Ui.Load(f, Ui.DataFile(Client), Ui.DataFile(Export))
+        Ui.Load(f, Ui.DataFile(Ui.Client), Ui.DataFile(Export))
         Dim first = Ui.Ctl(Of CheckedListBox)(f, "chklstbox1")
         Choose(f, "chklstbox1", 1, "btncomp1")
         Choose(f, "chklstbox1", 2, "btncomp1")
@@ -62,7 +59,7 @@ Public Class OutputTests
     <Fact>
     Sub MergeNeedsTheComparisonFields()
         Dim f = Ui.NewForm()
-        Ui.Load(f, Ui.DataFile(Client), Ui.DataFile(Export))
+        Ui.Load(f, Ui.DataFile(Ui.Client), Ui.DataFile(Export))
         Add(f, "chklstbox1", "Button3", 0)
         Choose(f, "chklstbox1", 1, "btncomp1")
         Assert.Equal({"Please choose two fields from client data file."}, Ui.Answer(Sub() Ui.Click(f, "Button12")))
@@ -101,7 +98,7 @@ Public Class OutputTests
     <Fact>
     Sub CreateWritesEveryRowOfOneFile()
         Dim f = Ui.NewForm()
-        Ui.Load(f, Ui.DataFile(Client), Nothing)
+        Ui.Load(f, Ui.DataFile(Ui.Client), Nothing)
         Add(f, "chklstbox1", "Button3", 3, 0)
         Ui.Ctl(Of ComboBox)(f, "cboResultdelimiter").Text = "059"
         Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button17")))

@@ -1,6 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-
 Public Class ProgramTests
 
     Private Shared Function XDoTool(ByVal args As String) As String

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -9,6 +6,9 @@ Imports System.Reflection
 ''' reflection. Modal dialogs are answered by a timer that ticks inside their modal loop.
 ''' </summary>
 Module Ui
+
+    ' A client data file: a range (Low to High) for each name.
+    Public ReadOnly Client As String() = {"""Name"",""Low"",""High"",""City""", """Ann"",""100"",""199"",""Oslo""", """Bob"",""200"",""299"",""Rome"""}
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
