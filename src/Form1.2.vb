@@ -121,14 +121,11 @@ Partial Public Class Form1
             Dim l As Long
             Dim result As Long
             Dim result2 As Long
-            ' The bar is reset only when it is at or near its end, so a repeated merge starts
-            ' again from 0.
+            ' The bar starts from 0 on every merge.
             result2 = UBound(the_array2, 1) - 1
             ProgressBar1.Maximum = UBound(the_array2, 1)
             ProgressBar1.Minimum = 0
-            If ProgressBar1.Value >= result2 Then
-                ProgressBar1.Value = 0
-            End If
+            ProgressBar1.Value = 0
             ' The file name is taken from the chosen second file, prefixed with MERGE and given no
             ' folder, so it resolves against the current directory. The file is created or
             ' truncated here, before the delimiter checks, so any later Exit Sub leaves it empty

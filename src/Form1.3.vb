@@ -60,10 +60,8 @@ Partial Public Class Form1
             ProgressBar1.Maximum = UBound(the_array2, 1)
             ProgressBar1.Minimum = 0
 
-            ' The bar is reset only when an earlier run left it at or near the end.
-            If ProgressBar1.Value >= no Then
-                ProgressBar1.Value = 0
-            End If
+            ' The bar starts from 0 on every join.
+            ProgressBar1.Value = 0
 
 
             ' The relative name puts the output in the current working directory, not the second

@@ -80,11 +80,8 @@ Partial Public Class Form1
 
             ProgressBar1.Maximum = arrayEnd
             ProgressBar1.Minimum = 0
-            ' The bar is reset only when it is at or near the end. Value += 1 below reaches
-            ' Maximum on the last row only when it started at 0.
-            If ProgressBar1.Value >= arrayEnd - 1 Then
-                ProgressBar1.Value = 0
-            End If
+            ' The bar starts from 0, so Value += 1 below reaches Maximum on the last row.
+            ProgressBar1.Value = 0
 
             ' A relative name, so "new" plus the file name is written to the current directory,
             ' not the source folder. False truncates any existing file.

@@ -15,9 +15,9 @@ Public Class OutputTests
     End Sub
 
     ' Low and High of the client file and Zip of the export file chosen; Name, City and Note listed.
-    Private Shared Function ReadyToMerge() As Form1
+    Private Shared Function ReadyToMerge(Optional ByVal client As String() = Nothing) As Form1
         Dim f = Ui.NewForm()
-        Ui.Load(f, Ui.DataFile(Ui.Client), Ui.DataFile(Export))
+        Ui.Load(f, Ui.DataFile(If(client, Ui.Client)), Ui.DataFile(Export))
         Choose(f, "chklstbox1", 1, "btncomp1")
         Choose(f, "chklstbox1", 2, "btncomp1")
         Choose(f, "chklstbox2", 1, "btncomp2")
@@ -86,6 +86,14 @@ Public Class OutputTests
         Dim seen = Ui.Answer(Sub() Ui.Click(f, "Button15"), DialogResult.Yes)
         Assert.Equal({"Are you sure you want to continue without a Separator?"}, seen)
         Assert.Equal({"Name" & vbTab & "Note" & vbTab & "Town", "Ann" & vbTab & "a" & vbTab & "Oslo", "Bob" & vbTab & "b" & vbTab & "Rome", "Cy" & vbTab & "c" & vbTab & "Bonn"}, File.ReadAllLines("JOINdata.csv"))
+    End Sub
+
+    <Fact>
+    Sub JoinAfterMergeStartsItsBarFromZero()
+        Dim f = ReadyToMerge(Ui.Client.Concat({"""Cid"",""300"",""399"",""Pisa"""}).ToArray())
+        Ui.Click(f, "Button12")
+        Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button15")))
+        Assert.Equal({"""Name"",""City"",""Note""", """Ann"",""Oslo"",""a;b""", """Bob"",""Rome"",""c""", """Cid"",""Pisa"",""d"""}, File.ReadAllLines("JOINdata.csv"))
     End Sub
 
     <Fact>
