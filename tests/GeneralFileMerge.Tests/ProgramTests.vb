@@ -86,4 +86,39 @@ Public Class ProgramTests
         End Try
     End Sub
 
+    ''' <summary>Help hands the help file beside the program to the CHM viewer that MONO_HELP_VIEWER names, here a recorder.</summary>
+    <Fact>
+    Sub HelpHandsTheHelpFileToTheViewer()
+        Dim f = Ui.NewForm()
+        Dim record = Path.Combine(Environment.CurrentDirectory, "viewed.txt")
+        File.WriteAllText("viewer", "#!/bin/sh" & vbLf & "echo ""$1"" > """ & record & """" & vbLf)
+        Process.Start("chmod", "+x viewer").WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Path.Combine(Environment.CurrentDirectory, "viewer"))
+        Try
+            Assert.Empty(Ui.Answer(Sub() Ui.Ctl(Of MenuItem)(f, "MenuItem4").PerformClick()))
+            Dim until = DateTime.Now.AddSeconds(10)
+            While (Not File.Exists(record) OrElse New FileInfo(record).Length = 0) AndAlso DateTime.Now < until
+                Threading.Thread.Sleep(100)
+            End While
+        Finally
+            Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Nothing)
+        End Try
+        Assert.Equal(Path.Combine(Application.StartupPath, "Mergemaster1.chm"), File.ReadAllText(record).Trim())
+        Assert.True(File.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Mergemaster1.chm")), "no help file beside the program")
+    End Sub
+
+    <Fact>
+    Sub AboutShowsNameAndVersionAndOkClosesIt()
+        Dim f = Ui.NewForm()
+        Dim label As String = Nothing, closed As Boolean
+        Ui.Answer(Sub() Ui.Ctl(Of MenuItem)(f, "MenuItem5").PerformClick(),
+                  Sub(dialog)
+                      label = Ui.Ctl(Of Label)(dialog, "Label1").Text
+                      Ui.Ctl(Of Button)(dialog, "Button1").PerformClick()
+                      closed = Not dialog.Visible
+                  End Sub)
+        Assert.Equal("General File Merge " & GetType(Form1).Assembly.GetName().Version.ToString(3), label)
+        Assert.True(closed, "OK left the About box open")
+    End Sub
+
 End Class
