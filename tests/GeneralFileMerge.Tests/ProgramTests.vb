@@ -57,6 +57,23 @@ Public Class ProgramTests
         Assert.True(f.IsDisposed)
     End Sub
 
+    ''' <summary>Writes a script of that name in the current folder that records its first argument; returns the record's path.</summary>
+    Private Shared Function Recorder(ByVal name As String) As String
+        Dim record = Path.Combine(Environment.CurrentDirectory, name & ".txt")
+        File.WriteAllText(name, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & record & """" & vbLf)
+        Process.Start("chmod", "+x " & name).WaitForExit()
+        Return record
+    End Function
+
+    ''' <summary>Waits, at most ten seconds, for the recorder to write, and returns what it recorded.</summary>
+    Private Shared Function Recorded(ByVal record As String) As String
+        Dim until = DateTime.Now.AddSeconds(10)
+        While (Not File.Exists(record) OrElse New FileInfo(record).Length = 0) AndAlso DateTime.Now < until
+            Threading.Thread.Sleep(100)
+        End While
+        Return File.ReadAllText(record).Trim()
+    End Function
+
     ''' <summary>
     ''' Each tutorial item hands its page in the program's folder to xdg-open, here a recorder put
     ''' first on PATH; the page must ship beside the program.
@@ -64,21 +81,15 @@ Public Class ProgramTests
     <Fact>
     Sub TutorialsHandTheirPageToTheBrowser()
         Dim f = Ui.NewForm()
-        Dim record = Path.Combine(Environment.CurrentDirectory, "opened.txt")
-        File.WriteAllText("xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" > """ & record & """" & vbLf)
-        Process.Start("chmod", "+x xdg-open").WaitForExit()
+        Dim record = Recorder("xdg-open")
         Dim path0 = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", Environment.CurrentDirectory & ":" & path0)
         Try
             For Each item In {"MenuItem8|Create", "MenuItem9|Merge", "MenuItem10|Join"}
                 File.Delete(record)
                 Ui.Ctl(Of MenuItem)(f, item.Split("|"c)(0)).PerformClick()
-                Dim until = DateTime.Now.AddSeconds(10)
-                While (Not File.Exists(record) OrElse New FileInfo(record).Length = 0) AndAlso DateTime.Now < until
-                    Threading.Thread.Sleep(100)
-                End While
                 Dim page = item.Split("|"c)(1) & " Files Video Tutorial.htm"
-                Assert.Equal(Path.Combine(Application.StartupPath, page), File.ReadAllText(record).Trim())
+                Assert.Equal(Path.Combine(Application.StartupPath, page), Recorded(record))
                 Assert.Contains("<li>", File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, page)))
             Next
         Finally
@@ -90,20 +101,14 @@ Public Class ProgramTests
     <Fact>
     Sub HelpHandsTheHelpFileToTheViewer()
         Dim f = Ui.NewForm()
-        Dim record = Path.Combine(Environment.CurrentDirectory, "viewed.txt")
-        File.WriteAllText("viewer", "#!/bin/sh" & vbLf & "echo ""$1"" > """ & record & """" & vbLf)
-        Process.Start("chmod", "+x viewer").WaitForExit()
+        Dim record = Recorder("viewer")
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Path.Combine(Environment.CurrentDirectory, "viewer"))
         Try
             Assert.Empty(Ui.Answer(Sub() Ui.Ctl(Of MenuItem)(f, "MenuItem4").PerformClick()))
-            Dim until = DateTime.Now.AddSeconds(10)
-            While (Not File.Exists(record) OrElse New FileInfo(record).Length = 0) AndAlso DateTime.Now < until
-                Threading.Thread.Sleep(100)
-            End While
         Finally
             Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Nothing)
         End Try
-        Assert.Equal(Path.Combine(Application.StartupPath, "Mergemaster1.chm"), File.ReadAllText(record).Trim())
+        Assert.Equal(Path.Combine(Application.StartupPath, "Mergemaster1.chm"), Recorded(record))
         Assert.True(File.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Mergemaster1.chm")), "no help file beside the program")
     End Sub
 
