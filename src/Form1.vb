@@ -175,7 +175,8 @@ Partial Public Class Form1
                 If len = 0 Then 'No Separator entered
                     MsgBox("Incorrect Separator! Please try again", MsgBoxStyle.Exclamation, )
                     ' Leaving early returns Nothing, and both button handlers test for that before
-                    ' filling the checklist. The reader is not closed on this path.
+                    ' filling the checklist.
+                    aFile.Close()
                     Exit Function
                 End If
             End If
@@ -261,6 +262,7 @@ Partial Public Class Form1
                 len = InStr(whole_file1, str2ndsep)
                 If len = 0 Then 'No Separator entered
                     MsgBox("Incorrect Separator! Please try again", MsgBoxStyle.Exclamation, )
+                    aFile.Close()
                     Exit Function
                 End If
             End If
