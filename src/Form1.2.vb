@@ -101,9 +101,9 @@ Partial Public Class Form1
         Position = InStrRev(savepath, Path.DirectorySeparatorChar)
         savepath = Microsoft.VisualBasic.Right(savepath, Len(savepath) - Position)
         temppath = cbosecondfile.Text
-        ' If the path has no directory separator, Position is 0 and Left gets -1, which throws
-        ' before the Try.
-        pathtowatch = Microsoft.VisualBasic.Left(temppath, Position - 1)
+        ' A path with no directory separator gives Position 0 and an empty folder, so an empty box
+        ' reaches the Try and its messages.
+        pathtowatch = Microsoft.VisualBasic.Left(temppath, Math.Max(Position - 1, 0))
         Try
             Dim bolcheck As Boolean
             Dim item1, item2, item3, compstring, testitem1, testitem,  txtintindex, txtintindex1, txtintindex2 As String
@@ -173,6 +173,7 @@ Partial Public Class Form1
                 
                 Dim strarray() As String
                 strarray = newBuildstring()
+                output = ""
 
              compstring = makecompstring()
             If compstring Is Nothing Then
@@ -209,7 +210,7 @@ Partial Public Class Form1
                     output = Replace(output, str1stsep, strRessep, 1, -1, CompareMethod.Binary)
                 output = Replace(output, str2ndsep, strRessep, 1, -1, CompareMethod.Binary)
             
-            sw.WriteLine(output, System.Text.Encoding.Default)
+            sw.WriteLine(output)
             output = ""
 
                 ' Both loops start at 1, so row 0 of the_array1 and of the_array2 is never
@@ -224,17 +225,17 @@ Partial Public Class Form1
                     item3 = Replace(the_array1(value2, txtintindex2), str1stsep, "", 1, -1, CompareMethod.Binary)
 
                     ' The range test compares strings, so ordering follows string comparison, not
-                    ' numeric value. The swap changes only the column indices, and they are not
-                    ' restored, so every later row pair uses the swapped indices.
+                    ' numeric value. A row whose low value is above its high value has the two
+                    ' values swapped for its own test.
                     If item1 > item3 Then
-                    swapvariable = txtintindex
-                    txtintindex = txtintindex2
-                    txtintindex2 = swapvariable
+                    swapvariable = item1
+                    item1 = item3
+                    item3 = swapvariable
                     End If
                     ' The range is inclusive at both ends. Every export row and client row pair
                     ' that matches writes its own line, so an export row inside several client
-                    ' ranges is written several times. With no matches, only the header line is
-                    ' written.
+                    ' ranges is written several times, and the bar stops at its end. With no matches,
+                    ' only the header line is written.
                     If item2 >= item1 And item2 <= item3 Then
                         For k = 0 To strarray.GetUpperBound(0)
                                 testitem1 = strarray(k)
@@ -310,8 +311,8 @@ Partial Public Class Form1
                         ' separator.
                         output = Replace(output, str1stsep, strRessep, 1, -1, CompareMethod.Binary)
                         output = Replace(output, str2ndsep, strRessep, 1, -1, CompareMethod.Binary)
-                            sw.WriteLine(output, System.Text.Encoding.Default)
-                            ProgressBar1.Value += 1
+                            sw.WriteLine(output)
+                            ProgressBar1.Increment(1)
                             output = ""
                         End If
                 Next
@@ -332,8 +333,8 @@ Partial Public Class Form1
         Finally
             If sw IsNot Nothing Then
                 sw.Close()
-                watchmerge.EnableRaisingEvents = False
             End If
+            If watchmerge IsNot Nothing Then watchmerge.EnableRaisingEvents = False
         End Try
     End Sub
     ''' <summary>

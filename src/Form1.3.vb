@@ -42,13 +42,13 @@ Partial Public Class Form1
 
         newfilename = cbosecondfile.Text
 
-        ' Text must contain a directory separator; for "C:\data\b.csv" index is 8, so newfilename is
-        ' "b.csv" and newoutfilepath is "C:\data".
+        ' For "C:\data\b.csv" index is 8, so newfilename is "b.csv" and newoutfilepath is "C:\data";
+        ' text without a directory separator, such as an empty box, gives an empty folder.
         index = InStrRev(newfilename, Path.DirectorySeparatorChar)
         newfilename = Microsoft.VisualBasic.Right(newfilename, Len(newfilename) - index)
 
         innernewfile = cbosecondfile.Text
-        newoutfilepath = Microsoft.VisualBasic.Left(innernewfile, index - 1)
+        newoutfilepath = Microsoft.VisualBasic.Left(innernewfile, Math.Max(index - 1, 0))
 
 
         Try
@@ -112,6 +112,7 @@ Partial Public Class Form1
             ' Each entry is "name  column   source", e.g. "Name  3   Export File": pos is 5, pos1
             ' is 8, the name is "Name" and the column is "3".
             arearray = newBuildstring()
+            output = ""
 
 
             ' The header line uses field names; no delimiter follows the last one.
@@ -134,7 +135,7 @@ Partial Public Class Form1
             ' turn the other file's qualifier into the result qualifier.
             output = Replace(output, str1stsep, strRessep)
             output = Replace(output, str2ndsep, strRessep)
-            MyReader1.WriteLine(output, Encoding.Default)
+            MyReader1.WriteLine(output)
 
             output = ""
             ' Rows are paired by position: row i of the_array1 joins row j of the_array2, both
@@ -249,7 +250,7 @@ Partial Public Class Form1
 
                 output = Replace(output, str1stsep, strRessep)
                 output = Replace(output, str2ndsep, strRessep)
-                MyReader1.WriteLine(output, Encoding.Default)
+                MyReader1.WriteLine(output)
 
                 ProgressBar1.Value += 1
 
@@ -293,11 +294,11 @@ Partial Public Class Form1
             If Not MyReader1 Is Nothing Then
                 MyReader1.Close()
             End If
-        End Try
 
-        If Not watchmerge Is Nothing Then
-            watchmerge.EnableRaisingEvents = False
-        End If
+            If Not watchmerge Is Nothing Then
+                watchmerge.EnableRaisingEvents = False
+            End If
+        End Try
 
     End Sub
 

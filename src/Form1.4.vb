@@ -54,11 +54,11 @@ Partial Public Class Form1
 
         strtmp = comboresult
 
-        ' The path must contain a directory separator. For "C:\data\a.txt", lngPos is 8, the name is
-        ' "a.txt" and the folder is "C:\data". With none, Left gets -1 and throws outside the Try.
+        ' For "C:\data\a.txt", lngPos is 8, the name is "a.txt" and the folder is "C:\data". Text with
+        ' no directory separator, such as two empty boxes, gives an empty folder.
         lngPos = InStrRev(comboresult, Path.DirectorySeparatorChar)
         comboresult = Microsoft.VisualBasic.Right(comboresult, Len(comboresult) - lngPos)
-        strfirstnewpath = Microsoft.VisualBasic.Left(strtmp, lngPos - 1)
+        strfirstnewpath = Microsoft.VisualBasic.Left(strtmp, Math.Max(lngPos - 1, 0))
 
         Try
 
@@ -126,6 +126,7 @@ Partial Public Class Form1
 
             strResdel = Chr(cboResultdelimiter.Text)
 
+            output = ""
             For m = 0 To selections.GetUpperBound(0)
                 delimiter1stFirst = 0
                 delimiter1stSecond = 0
@@ -218,8 +219,10 @@ Partial Public Class Form1
                 Next delimiter1stFirst
             Else
                 arrayEnd = UBound(the_array2)
+                ' The last row is the empty piece after a final line break; a file that does not end
+                ' with one has no such row, so its last row is written too.
+                If the_array2(arrayEnd, 0) <> "" Then arrayEnd = arrayEnd + 1
 
-                ' This branch stops at UBound - 1, one row earlier than the first branch.
                 For delimiter1stSecond = 1 To arrayEnd - 1
                     For m = 0 To selections.GetUpperBound(0)
                         holder = selections(m)
@@ -291,10 +294,8 @@ Partial Public Class Form1
             ' Runs on every exit path, including the validation Exit Sub statements above.
             If Not sw Is Nothing Then sw.Close()
 
+            If Not watchmerge Is Nothing Then watchmerge.EnableRaisingEvents = False
         End Try
-
-        ' Skipped when the Sub exits early during validation.
-        watchmerge.EnableRaisingEvents = False
 
     End Sub
 

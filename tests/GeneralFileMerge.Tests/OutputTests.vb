@@ -1,6 +1,7 @@
 Public Class OutputTests
 
-    Private Shared ReadOnly Export As String() = {"""Id"",""Zip"",""Note""", """1"",""150"",""a;b""", """2"",""250"",""c""", """3"",""999"",""d"""}
+    ' A brace in a value is written as it stands.
+    Private Shared ReadOnly Export As String() = {"""Id"",""Zip"",""Note""", """1"",""150"",""a;b""", """2"",""250"",""{c}""", """3"",""999"",""d"""}
 
     Private Shared Sub Choose(ByVal f As Form1, ByVal list As String, ByVal index As Integer, ByVal button As String)
         Ui.Ctl(Of CheckedListBox)(f, list).SelectedIndex = index
@@ -30,8 +31,24 @@ Public Class OutputTests
     Sub MergeWritesRowsWhoseKeyLiesInARange()
         Dim f = ReadyToMerge()
         Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button12")))
-        Assert.Equal({"""Name"",""City"",""Note""", """Ann"",""Oslo"",""a;b""", """Bob"",""Rome"",""c"""}, File.ReadAllLines("MERGEdata.csv"))
+        Assert.Equal({"""Name"",""City"",""Note""", """Ann"",""Oslo"",""a;b""", """Bob"",""Rome"",""{c}"""}, File.ReadAllLines("MERGEdata.csv"))
         Assert.Equal(2, Ui.Ctl(Of ProgressBar)(f, "ProgressBar1").Value)
+    End Sub
+
+    <Fact>
+    Sub MergeTakesReversedAndOverlappingRanges()
+        ' Cy's range is given high to low; Bob's range holds every key, so five lines exceed the bar's four rows.
+        Dim f = ReadyToMerge({"""Name"",""Low"",""High"",""City""", """Cy"",""999"",""900"",""Pisa""", """Ann"",""100"",""199"",""Oslo""", """Bob"",""100"",""999"",""Rome"""})
+        Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button12")))
+        Assert.Equal({"""Name"",""City"",""Note""", """Ann"",""Oslo"",""a;b""", """Bob"",""Rome"",""a;b""", """Bob"",""Rome"",""{c}""", """Cy"",""Pisa"",""d""", """Bob"",""Rome"",""d"""}, File.ReadAllLines("MERGEdata.csv"))
+    End Sub
+
+    <Fact>
+    Sub MergeJoinAndCreateWithoutFilesSayWhatIsMissing()
+        Dim f = Ui.NewForm()
+        Assert.Equal({"Browse for files and add to Merge File List!"}, Ui.Answer(Sub() Ui.Click(f, "Button12")))
+        Assert.Equal({"Browse for files and add to Merge File List!"}, Ui.Answer(Sub() Ui.Click(f, "Button15")))
+        Assert.Equal({"Enter the correct file to the corresponding list and click the appropriate button!"}, Ui.Answer(Sub() Ui.Click(f, "Button17")))
     End Sub
 
     <Fact>
@@ -91,16 +108,26 @@ Public Class OutputTests
     <Fact>
     Sub JoinAfterMergeStartsItsBarFromZero()
         Dim f = ReadyToMerge(Ui.Client.Concat({"""Cid"",""300"",""399"",""Pisa"""}).ToArray())
-        Ui.Click(f, "Button12")
+        Ui.Answer(Sub() Ui.Click(f, "Button12"))
         Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button15")))
-        Assert.Equal({"""Name"",""City"",""Note""", """Ann"",""Oslo"",""a;b""", """Bob"",""Rome"",""c""", """Cid"",""Pisa"",""d"""}, File.ReadAllLines("JOINdata.csv"))
+        Assert.Equal({"""Name"",""City"",""Note""", """Ann"",""Oslo"",""a;b""", """Bob"",""Rome"",""{c}""", """Cid"",""Pisa"",""d"""}, File.ReadAllLines("JOINdata.csv"))
     End Sub
 
     <Fact>
     Sub JoinRefusesAShorterFirstFile()
         Dim f = ReadyToMerge()
+        ' With Note moved to the top, the refused row is left half built.
+        Dim list = Ui.Ctl(Of ListView)(f, "ListView1")
+        Ui.SelectRow(list, 2)
+        Ui.Click(f, "Button10")
+        Ui.Click(f, "Button10")
         Dim seen = Ui.Answer(Sub() Ui.Click(f, "Button15"))
         Assert.Equal({"Enter the correct file to the corresponding list and click the appropriate button!"}, seen)
+        ' The next Join and Merge start their header afresh.
+        Ui.Answer(Sub() Ui.Click(f, "Button15"))
+        Assert.Equal("""Note"",""Name"",""City""", File.ReadAllLines("JOINdata.csv")(0))
+        Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button12")))
+        Assert.Equal("""Note"",""Name"",""City""", File.ReadAllLines("MERGEdata.csv")(0))
     End Sub
 
     <Fact>
@@ -111,6 +138,20 @@ Public Class OutputTests
         Ui.Ctl(Of ComboBox)(f, "cboResultdelimiter").Text = "059"
         Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button17")))
         Assert.Equal({"""Name"";""City""", """Ann"";""Oslo""", """Bob"";""Rome"""}, File.ReadAllLines("newdata.csv"))
+    End Sub
+
+    <Fact>
+    Sub CreateFromTheExportFileWritesItsLastRow()
+        Dim f = Ui.NewForm()
+        Dim export = Ui.DataFile("""Id"",""Note""", """1"",""a""", """2"",""b""")
+        For Each content In {File.ReadAllText(export), File.ReadAllText(export).TrimEnd()}
+            File.WriteAllText(export, content)
+            Ui.Load(f, Nothing, export)
+            Ui.Ctl(Of ListView)(f, "ListView1").Items.Clear()
+            Add(f, "chklstbox2", "Button8", 0, 1)
+            Assert.Empty(Ui.Answer(Sub() Ui.Click(f, "Button17")))
+            Assert.Equal({"""Id"",""Note""", """1"",""a""", """2"",""b"""}, File.ReadAllLines("newdata.csv"))
+        Next
     End Sub
 
     <Fact>
