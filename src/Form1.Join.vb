@@ -19,7 +19,7 @@ Partial Public Class Form1
     ' Button to start the Join process
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         Dim newfilename As String
-        Dim MyReader1 As StreamWriter
+        Dim sw As StreamWriter
         Dim index As Integer
         Dim a As Integer
         Dim arearray() As String
@@ -66,7 +66,7 @@ Partial Public Class Form1
 
             ' The relative name puts the output in the current working directory, not the second
             ' file's folder, and False overwrites an existing file of that name.
-            MyReader1 = New StreamWriter("JOIN" & newfilename, False, Encoding.Default)
+            sw = New StreamWriter("JOIN" & newfilename, False, Encoding.Default)
 
 
 
@@ -135,7 +135,7 @@ Partial Public Class Form1
             ' turn the other file's qualifier into the result qualifier.
             output = Replace(output, str1stsep, strRessep)
             output = Replace(output, str2ndsep, strRessep)
-            MyReader1.WriteLine(output)
+            sw.WriteLine(output)
 
             output = ""
             ' Rows are paired by position: row i of the_array1 joins row j of the_array2, both
@@ -250,7 +250,7 @@ Partial Public Class Form1
 
                 output = Replace(output, str1stsep, strRessep)
                 output = Replace(output, str2ndsep, strRessep)
-                MyReader1.WriteLine(output)
+                sw.WriteLine(output)
 
                 ProgressBar1.Value += 1
 
@@ -291,8 +291,8 @@ Partial Public Class Form1
         Finally
 
             ' Runs on every exit from the Try block, including the validation exits.
-            If Not MyReader1 Is Nothing Then
-                MyReader1.Close()
+            If Not sw Is Nothing Then
+                sw.Close()
             End If
 
             If Not watchmerge Is Nothing Then
@@ -561,15 +561,15 @@ Partial Public Class Form1
     ''' be selected; SelectedIndex -1 makes GetItemChecked fail.
     ''' </summary>
     Private Sub changeitem()
-        Dim blah As String
-        Dim newone As String
+        Dim newtext As String
+        Dim oldtext As String
 
-        newone = chklstbox1.SelectedItem
+        oldtext = chklstbox1.SelectedItem
 
-        If InStr(newone, "*") <> 0 Then
-            blah = Replace(newone, "*", "")
+        If InStr(oldtext, "*") <> 0 Then
+            newtext = Replace(oldtext, "*", "")
         Else
-            blah = "*" & newone & "*"
+            newtext = "*" & oldtext & "*"
         End If
 
         chklstbox1.BeginUpdate()
@@ -578,17 +578,17 @@ Partial Public Class Form1
         ' is applied again.
         If chklstbox1.GetItemChecked(chklstbox1.SelectedIndex) Then
 
-            chklstbox1.Items.Insert(chklstbox1.SelectedIndex + 1, blah)
+            chklstbox1.Items.Insert(chklstbox1.SelectedIndex + 1, newtext)
             chklstbox1.Items.RemoveAt(chklstbox1.SelectedIndex)
-            chklstbox1.SelectedItem = blah
+            chklstbox1.SelectedItem = newtext
             chklstbox1.SetItemChecked(chklstbox1.SelectedIndex, True)
 
 
         Else
 
-            chklstbox1.Items.Insert(chklstbox1.SelectedIndex + 1, blah)
+            chklstbox1.Items.Insert(chklstbox1.SelectedIndex + 1, newtext)
             chklstbox1.Items.RemoveAt(chklstbox1.SelectedIndex)
-            chklstbox1.SelectedItem = blah
+            chklstbox1.SelectedItem = newtext
 
         End If
         chklstbox1.EndUpdate()
@@ -598,32 +598,32 @@ Partial Public Class Form1
     ''' Same toggle as changeitem, applied to chklstbox2.
     ''' </summary>
     Private Sub changeitem1()
-        Dim blah1 As String
-        Dim newone1 As String
+        Dim newtext As String
+        Dim oldtext As String
 
-        newone1 = chklstbox2.SelectedItem
+        oldtext = chklstbox2.SelectedItem
 
 
-        If InStr(newone1, "*") <> 0 Then
-            blah1 = Replace(newone1, "*", "")
+        If InStr(oldtext, "*") <> 0 Then
+            newtext = Replace(oldtext, "*", "")
         Else
-            blah1 = "*" & newone1 & "*"
+            newtext = "*" & oldtext & "*"
         End If
 
         chklstbox2.BeginUpdate()
         If chklstbox2.GetItemChecked(chklstbox2.SelectedIndex) Then
 
-            chklstbox2.Items.Insert(chklstbox2.SelectedIndex + 1, blah1)
+            chklstbox2.Items.Insert(chklstbox2.SelectedIndex + 1, newtext)
             chklstbox2.Items.RemoveAt(chklstbox2.SelectedIndex)
-            chklstbox2.SelectedItem = blah1
+            chklstbox2.SelectedItem = newtext
             chklstbox2.SetItemChecked(chklstbox2.SelectedIndex, True)
 
 
         Else
 
-            chklstbox2.Items.Insert(chklstbox2.SelectedIndex + 1, blah1)
+            chklstbox2.Items.Insert(chklstbox2.SelectedIndex + 1, newtext)
             chklstbox2.Items.RemoveAt(chklstbox2.SelectedIndex)
-            chklstbox2.SelectedItem = blah1
+            chklstbox2.SelectedItem = newtext
 
         End If
         chklstbox2.EndUpdate()
