@@ -369,7 +369,7 @@ Partial Public Class Form1
 
         Dim itemlen As Long
 
-        Dim summer As String
+        Dim fieldname As String
 
         Dim i As Long
 
@@ -377,22 +377,22 @@ Partial Public Class Form1
 
         For i = 0 To chklstbox1.CheckedItems.Count - 1
 
-            summer = chklstbox1.CheckedItems.Item(CInt(i))
-            itemlen = Len(summer)
+            fieldname = chklstbox1.CheckedItems.Item(CInt(i))
+            itemlen = Len(fieldname)
 
             ' A name wrapped in asterisks loses only the outer pair, so "*Age*" becomes "Age".
             ' Inner asterisks stay, and a lone "*" becomes empty.
-            If InStr(summer, "*") = 1 And InStrRev(summer, "*") = itemlen Then
-                summer = Strings.Left(summer, itemlen - 1)
-                summer = Replace(summer, "*", "", 1, 1)
+            If InStr(fieldname, "*") = 1 And InStrRev(fieldname, "*") = itemlen Then
+                fieldname = Strings.Left(fieldname, itemlen - 1)
+                fieldname = Replace(fieldname, "*", "", 1, 1)
             End If
             If i < chklstbox1.CheckedItems.Count - 1 Then
                 ' Entry format is "name  label   index" with two spaces, then three;
                 ' addlistviewitems parses these exact runs. The index is the checklist position,
                 ' which equals the column in row 0.
-                allitems = allitems & summer & "  Field Data File   " & chklstbox1.CheckedIndices.Item(CInt(i)) & ","
+                allitems = allitems & fieldname & "  Field Data File   " & chklstbox1.CheckedIndices.Item(CInt(i)) & ","
             Else
-                allitems = allitems & summer & "  Field Data File   " & chklstbox1.CheckedIndices.Item(CInt(i))
+                allitems = allitems & fieldname & "  Field Data File   " & chklstbox1.CheckedIndices.Item(CInt(i))
             End If
 
         Next
@@ -404,7 +404,7 @@ Partial Public Class Form1
 
         Dim itemlen As Long
 
-        Dim summer As String
+        Dim fieldname As String
 
         Dim i As Long
 
@@ -412,17 +412,17 @@ Partial Public Class Form1
 
         For i = 0 To chklstbox2.CheckedItems.Count - 1
 
-            summer = chklstbox2.CheckedItems.Item(CInt(i))
-            itemlen = Len(summer)
+            fieldname = chklstbox2.CheckedItems.Item(CInt(i))
+            itemlen = Len(fieldname)
 
-            If InStr(summer, "*") = 1 And InStrRev(summer, "*") = itemlen Then
-                summer = Strings.Left(summer, itemlen - 1)
-                summer = Replace(summer, "*", "", 1, 1)
+            If InStr(fieldname, "*") = 1 And InStrRev(fieldname, "*") = itemlen Then
+                fieldname = Strings.Left(fieldname, itemlen - 1)
+                fieldname = Replace(fieldname, "*", "", 1, 1)
             End If
             If i < chklstbox2.CheckedItems.Count - 1 Then
-                allitems = allitems & summer & "  Export File   " & chklstbox2.CheckedIndices.Item(CInt(i)) & ","
+                allitems = allitems & fieldname & "  Export File   " & chklstbox2.CheckedIndices.Item(CInt(i)) & ","
             Else
-                allitems = allitems & summer & "  Export File   " & chklstbox2.CheckedIndices.Item(CInt(i))
+                allitems = allitems & fieldname & "  Export File   " & chklstbox2.CheckedIndices.Item(CInt(i))
             End If
 
 
@@ -438,12 +438,12 @@ Partial Public Class Form1
         Dim itemIndex As String
         Dim itemString As String
 
-        Dim theFanMail As String = getcheckitems()
+        Dim allitems As String = getcheckitems()
         Dim theFieldname() As String
         Dim pos1 As Long
         Dim pos2 As Long
 
-        theFieldname = Split(theFanMail, ",")
+        theFieldname = Split(allitems, ",")
 
         ListView1.View = View.Details
 
@@ -490,12 +490,12 @@ Partial Public Class Form1
         Dim itemName As String
         Dim itemIndex As String
         Dim itemString As String
-        Dim theFanMail As String = getcheckitems1()
+        Dim allitems As String = getcheckitems1()
         Dim theFieldname() As String
         Dim pos1 As Long
         Dim pos2 As Long
 
-        theFieldname = Split(theFanMail, ",")
+        theFieldname = Split(allitems, ",")
 
         ListView1.View = View.Details
 
