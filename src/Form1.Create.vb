@@ -24,16 +24,16 @@ Partial Public Class Form1
         Dim holder As String
         Dim holder1 As String
         Dim holder2 As String
-        Dim origral As String
+        Dim fieldvalue As String
         Dim holder3 As String
         Dim x As Long
-        Dim delimiter1stFirst As Long
+        Dim row1 As Long
         Dim entryfirstprint As Boolean
         Dim array2end As Long
         Dim arraycounter2 As Long
         Dim holder4 As String
         Dim holder5 As String
-        Dim delimiter1stSecond As Long
+        Dim row2 As Long
         Dim delimiter2ndSecond As Long
         Dim delimiter2ndFirst As Long
         Dim comboresult As String
@@ -41,8 +41,8 @@ Partial Public Class Form1
         Dim strfirstnewpath As String
         Dim strtmp As String
         Dim m As Integer
-        Dim intFile As Long
-        Dim acode As String
+        Dim entryno As Long
+        Dim entryitem As String
 
         ' A path in the second box takes precedence, and its file name becomes the base of the
         ' output name.
@@ -128,8 +128,8 @@ Partial Public Class Form1
 
             output = ""
             For m = 0 To selections.GetUpperBound(0)
-                delimiter1stFirst = 0
-                delimiter1stSecond = 0
+                row1 = 0
+                row2 = 0
                 holder = selections(m)
 
                 ' Selections read "name  column   ". The name is everything before the first
@@ -159,7 +159,7 @@ Partial Public Class Form1
                 arrayEnd = UBound(the_array1)
 
                 ' Row 0 is never written. This branch runs through UBound inclusive.
-                For delimiter1stFirst = 1 To arrayEnd
+                For row1 = 1 To arrayEnd
 
                     For m = 0 To selections.GetUpperBound(0)
                         holder = selections(m)
@@ -177,33 +177,33 @@ Partial Public Class Form1
                         If booltest = True Then
                             Dim maxentries As Long
                             maxentries = entryarray.GetUpperBound(0)
-                            For intFile = 0 To maxentries
-                                acode = entryarray(intFile)
-                                If acode = holder2 Then
+                            For entryno = 0 To maxentries
+                                entryitem = entryarray(entryno)
+                                If entryitem = holder2 Then
                                     entryfirstprint = True
                                     Exit For
                                 End If
-                            Next intFile
+                            Next entryno
                         End If
 
                         If m = selections.GetUpperBound(0) Then
                             ' holder2 is a string, converted implicitly to an integer index. A
                             ' column past the array's bound throws IndexOutOfRangeException.
-                            origral = the_array1(delimiter1stFirst, holder2)
+                            fieldvalue = the_array1(row1, holder2)
                             ' The input separator is removed before the value is wrapped in the
                             ' output separator.
-                            origral = Replace(origral, str1stsep, "")
+                            fieldvalue = Replace(fieldvalue, str1stsep, "")
                             If entryfirstprint Then
-                                origral = Replace(origral, preventrydel, newentrydel)
+                                fieldvalue = Replace(fieldvalue, preventrydel, newentrydel)
                             End If
-                            output = output & strRessep & origral & strRessep
+                            output = output & strRessep & fieldvalue & strRessep
                         Else
-                            origral = the_array1(delimiter1stFirst, holder2)
-                            origral = Replace(origral, str1stsep, "")
+                            fieldvalue = the_array1(row1, holder2)
+                            fieldvalue = Replace(fieldvalue, str1stsep, "")
                             If entryfirstprint Then
-                                origral = Replace(origral, preventrydel, newentrydel)
+                                fieldvalue = Replace(fieldvalue, preventrydel, newentrydel)
                             End If
-                            output = output & strRessep & origral & strRessep & strResdel
+                            output = output & strRessep & fieldvalue & strRessep & strResdel
 
                         End If
 
@@ -216,14 +216,14 @@ Partial Public Class Form1
                     ProgressBar1.Value += 1
                     output = ""
 
-                Next delimiter1stFirst
+                Next row1
             Else
                 arrayEnd = UBound(the_array2)
                 ' The last row is the empty piece after a final line break; a file that does not end
                 ' with one has no such row, so its last row is written too.
                 If the_array2(arrayEnd, 0) <> "" Then arrayEnd = arrayEnd + 1
 
-                For delimiter1stSecond = 1 To arrayEnd - 1
+                For row2 = 1 To arrayEnd - 1
                     For m = 0 To selections.GetUpperBound(0)
                         holder = selections(m)
                         entryfirstprint = False
@@ -234,26 +234,26 @@ Partial Public Class Form1
                         If booltest = True Then
                             Dim maxentries As Long
                             maxentries = entryarray.GetUpperBound(0)
-                            For intFile = 0 To maxentries
-                                acode = entryarray(intFile)
-                                If acode = holder2 Then
+                            For entryno = 0 To maxentries
+                                entryitem = entryarray(entryno)
+                                If entryitem = holder2 Then
                                     entryfirstprint = True
                                     Exit For
                                 End If
-                            Next intFile
+                            Next entryno
                         End If
 
 
                         If m = selections.GetUpperBound(0) Then
 
-                            holder1 = the_array2(delimiter1stSecond, holder2)
+                            holder1 = the_array2(row2, holder2)
                             holder1 = Replace(holder1, str2ndsep, "")
                             If entryfirstprint Then
                                 holder1 = Replace(holder1, preventrydel, newentrydel)
                             End If
                             output = output & strRessep & holder1 & strRessep
                         Else
-                            holder1 = the_array2(delimiter1stSecond, holder2)
+                            holder1 = the_array2(row2, holder2)
                             holder1 = Replace(holder1, str2ndsep, "")
                             If entryfirstprint Then
                                 holder1 = Replace(holder1, preventrydel, newentrydel)
@@ -273,7 +273,7 @@ Partial Public Class Form1
                     output = ""
 
 
-                Next delimiter1stSecond
+                Next row2
 
             End If
             ' Reached only after every row has been written.
@@ -300,14 +300,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
-        Dim keys As New multientry()
+        Dim entrydialog As New multientry()
         ListView1.Focus()
         ' The focused item is stored before the selection check, so it is set even when the dialog
         ' is not shown.
         newitem = ListView1.FocusedItem
         If ListView1.SelectedItems.Count > 0 Then
 
-            keys.ShowDialog()
+            entrydialog.ShowDialog()
         Else
             MsgBox("Please select a multi-entry field from the Merge File list!")
             Exit Sub
@@ -315,18 +315,18 @@ Partial Public Class Form1
 
         ' "*****" means the literal text in the box is used. Any other entry is a character code
         ' passed to Chr.
-        If keys.cboprevmultidel.Text = "*****" Then
+        If entrydialog.cboprevmultidel.Text = "*****" Then
 
-            preventrydel = keys.txtprevval.Text
+            preventrydel = entrydialog.txtprevval.Text
 
         Else
-            preventrydel = Chr(keys.cboprevmultidel.Text)
+            preventrydel = Chr(entrydialog.cboprevmultidel.Text)
         End If
 
-        If keys.cbonewmultidel.Text = "*****" Then
-            newentrydel = keys.txtnewval.Text
+        If entrydialog.cbonewmultidel.Text = "*****" Then
+            newentrydel = entrydialog.txtnewval.Text
         Else
-            newentrydel = Chr(keys.cbonewmultidel.Text)
+            newentrydel = Chr(entrydialog.cbonewmultidel.Text)
         End If
 
 
