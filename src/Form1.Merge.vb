@@ -10,13 +10,13 @@ Partial Public Class Form1
     Public y As Integer
     Public sarray1(0) As String
     Public output As String
-    Public strindex As Integer
-    Public strindex1 As Integer
-    Public strindex2 As Integer
+    Public lowindex As Integer
+    Public keyindex As Integer
+    Public highindex As Integer
     Private Const LITCCRLF As String = vbCr & vbLf
-    Public oVar As Object
-    Public oVar1 As Object
-    Public oVar2 As Object
+    Public lowfield As Object
+    Public keyfield As Object
+    Public highfield As Object
     Public holdindex1 As Long
     Public holdindex2 As Long
     Public preventrydel As String
@@ -40,20 +40,20 @@ Partial Public Class Form1
     Private Function makecompstring() As Object
         Dim cntpos As Integer
         Dim delimpos As Long
-        oVar = sarray(0)
-        oVar2 = sarray(1)
-        If oVar Is Nothing Then
+        lowfield = sarray(0)
+        highfield = sarray(1)
+        If lowfield Is Nothing Then
             MsgBox("Please choose two fields from client data file.", _
                              vbExclamation, "Validate")
             Exit Function
         Else
-            If oVar2 Is Nothing Then
+            If highfield Is Nothing Then
                 MsgBox("Please choose two fields from client data file.", _
                                  vbExclamation, "Validate")
                 Exit Function
             Else
-                oVar1 = sarray1(0)
-                If oVar1 Is Nothing Then
+                keyfield = sarray1(0)
+                If keyfield Is Nothing Then
                     MsgBox("Please choose one field from export file.", _
                                      vbExclamation, "Validate")
                     Exit Function
@@ -68,25 +68,25 @@ Partial Public Class Form1
         ' "Name,3,FirstFile", cntpos is 5 and delimpos is 7, so Mid starts at position 6.
         cntpos = InStr(strtest, ",")
         delimpos = InStr(cntpos + 1, strtest, ",")
-        strindex = Mid(strtest, cntpos + 1, delimpos - cntpos)
+        lowindex = Mid(strtest, cntpos + 1, delimpos - cntpos)
 
         strtest = sarray(1)
 
         cntpos = InStr(strtest, ",")
         delimpos = InStr(cntpos + 1, strtest, ",")
-        strindex2 = Mid(strtest, cntpos + 1, delimpos - cntpos)
+        highindex = Mid(strtest, cntpos + 1, delimpos - cntpos)
 
         Dim strhold As String
         strhold = sarray1(0)
 
         cntpos = InStr(strhold, ",")
         delimpos = InStr(cntpos + 1, strhold, ",")
-        strindex1 = Mid(strhold, cntpos + 1, delimpos - cntpos)
+        keyindex = Mid(strhold, cntpos + 1, delimpos - cntpos)
 
         ' The order is the client low field, then the export key field, then the client high
         ' field. The three values are Integers turned back into text, so no extra commas appear
         ' between them.
-        makecompstring = strindex & "," & strindex1 & "," & strindex2
+        makecompstring = lowindex & "," & keyindex & "," & highindex
     End Function
 
 
@@ -106,7 +106,7 @@ Partial Public Class Form1
         pathtowatch = Microsoft.VisualBasic.Left(temppath, Math.Max(Position - 1, 0))
         Try
             Dim bolcheck As Boolean
-            Dim item1, item2, item3, compstring, testitem1, testitem,  txtintindex, txtintindex1, txtintindex2 As String
+            Dim item1, item2, item3, compstring, testitem1, testitem,  lowcolumn, keycolumn, highcolumn As String
             Dim swapvariable As Object
             Dim cntpos As Long
             Dim delimpos As Long
@@ -187,9 +187,9 @@ Partial Public Class Form1
             cntpos = InStr(compstring, ",")
             delimpos = InStr(cntpos + 1, compstring, ",", CompareMethod.Text)
 
-            txtintindex = Microsoft.VisualBasic.Left(compstring, cntpos - 1)
-            txtintindex1 = Mid(compstring, cntpos + 1, delimpos - (cntpos + 1))
-            txtintindex2 = Microsoft.VisualBasic.Right(compstring, Len(compstring) - delimpos)
+            lowcolumn = Microsoft.VisualBasic.Left(compstring, cntpos - 1)
+            keycolumn = Mid(compstring, cntpos + 1, delimpos - (cntpos + 1))
+            highcolumn = Microsoft.VisualBasic.Right(compstring, Len(compstring) - delimpos)
             For k = 0 To strarray.GetUpperBound(0)
                     value2 = 0
                 l = 0
@@ -220,9 +220,9 @@ Partial Public Class Form1
                 For value2 = 1 To UBound(the_array1, 1)
                     ' Input separators are stripped before comparing, so quoted and unquoted
                     ' values compare equal.
-                    item1 = Replace(the_array1(value2, txtintindex), str1stsep, "", 1, -1, CompareMethod.Binary)
-                    item2 = Replace(the_array2(l, txtintindex1), str2ndsep, "", 1, -1, CompareMethod.Binary)
-                    item3 = Replace(the_array1(value2, txtintindex2), str1stsep, "", 1, -1, CompareMethod.Binary)
+                    item1 = Replace(the_array1(value2, lowcolumn), str1stsep, "", 1, -1, CompareMethod.Binary)
+                    item2 = Replace(the_array2(l, keycolumn), str2ndsep, "", 1, -1, CompareMethod.Binary)
+                    item3 = Replace(the_array1(value2, highcolumn), str1stsep, "", 1, -1, CompareMethod.Binary)
 
                     ' The range test compares strings, so ordering follows string comparison, not
                     ' numeric value. A row whose low value is above its high value has the two
