@@ -7,7 +7,6 @@ Imports System.Text
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
-    Const sCRLF = vbCrLf
     Public arrayEnd As Long
     Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
 
@@ -19,20 +18,12 @@ Partial Public Class Form1
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
 
         Dim sw As System.IO.StreamWriter = Nothing
-        Dim strDir As String
-        Dim arraycounter As Long
         Dim holder As String
         Dim holder1 As String
         Dim holder2 As String
         Dim fieldvalue As String
-        Dim holder3 As String
-        Dim x As Long
         Dim row1 As Long
         Dim entryfirstprint As Boolean
-        Dim array2end As Long
-        Dim arraycounter2 As Long
-        Dim holder4 As String
-        Dim holder5 As String
         Dim row2 As Long
         Dim delimiter2ndSecond As Long
         Dim delimiter2ndFirst As Long
@@ -61,10 +52,6 @@ Partial Public Class Form1
         strfirstnewpath = Microsoft.VisualBasic.Left(strtmp, Math.Max(lngPos - 1, 0))
 
         Try
-
-            Dim tempfile As String
-
-            Dim strhold As String
 
             Dim selections() As String = newBuildstring()
 

@@ -34,7 +34,6 @@ Partial Public Class Form1
         Dim booltest As Boolean
         Dim pos As Long
         Dim pos1 As Long
-        Dim no As Long
         Dim innernewfile As String
         Dim newoutfilepath As String
         Dim lastitemno As String
@@ -56,7 +55,6 @@ Partial Public Class Form1
 
             ' Each data row below adds one to the bar, so Maximum is the last row index of
             ' the_array2.
-            no = UBound(the_array2, 1) - 1
             ProgressBar1.Maximum = UBound(the_array2, 1)
             ProgressBar1.Minimum = 0
 

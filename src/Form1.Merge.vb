@@ -13,7 +13,6 @@ Partial Public Class Form1
     Public lowindex As Integer
     Public keyindex As Integer
     Public highindex As Integer
-    Private Const LITCCRLF As String = vbCr & vbLf
     Public lowfield As Object
     Public keyfield As Object
     Public highfield As Object
@@ -95,7 +94,6 @@ Partial Public Class Form1
         Dim sw As StreamWriter
         Dim savepath As String = cbosecondfile.Text
         Dim Position As Long
-        Dim i As Integer
         Dim pathtowatch As String
         Dim temppath As String
         Position = InStrRev(savepath, Path.DirectorySeparatorChar)
@@ -111,18 +109,12 @@ Partial Public Class Form1
             Dim cntpos As Long
             Dim delimpos As Long
             Dim cntpos1 As Long
-            Dim delimpos1 As Long
             Dim value2 As Long
-            Dim value3 As Long
-            Dim value1 As Long
 
             Dim j As Long
             Dim k As Integer
             Dim l As Long
-            Dim result As Long
-            Dim result2 As Long
             ' The bar starts from 0 on every merge.
-            result2 = UBound(the_array2, 1) - 1
             ProgressBar1.Maximum = UBound(the_array2, 1)
             ProgressBar1.Minimum = 0
             ProgressBar1.Value = 0
@@ -361,10 +353,8 @@ Partial Public Class Form1
              ByVal e As System.EventArgs) Handles btncomp1.Click
         ' this algorithm only caters to one item click, check clear and click another item; let the client know they must uncheck a box to add another
 
-        Dim result As Long
         Dim y As String
         Dim z As String
-        result = UBound(sarray, 1)
         y = sarray(0)
         z = sarray(1)
         Dim cntpos As Long

@@ -33,7 +33,6 @@ Partial Public Class Form1
 
     Public sarray(1) As String
 
-    Private Const a As String = vbCrLf
 
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents cbosecondfile As System.Windows.Forms.ComboBox
