@@ -1,7 +1,6 @@
 Imports System.Data.OleDb
 Imports System.IO
 Imports Microsoft.VisualBasic
-Imports Microsoft.VisualBasic.Compatibility.VB6
 Imports Microsoft.Win32
 Imports System.Text
 
